@@ -1,0 +1,3 @@
+Public Class BugReport
+    Inherits System.Windows.Forms.Form
+End Class

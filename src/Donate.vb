@@ -1,0 +1,3 @@
+Public Class Donate
+    Inherits System.Windows.Forms.Form
+End Class

@@ -1,0 +1,3 @@
+Public Class Update
+    Inherits System.Windows.Forms.Form
+End Class
