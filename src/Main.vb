@@ -327,7 +327,6 @@ Public Class Main
             If PictureBox1.Image IsNot Nothing Then
                 g = e.Graphics
                 g.DrawImage(PictureBox1.Image, 25, 25, bmpTemplate.Width, bmpTemplate.Height)
-                g.Dispose()
             End If
         Catch ex As Exception
             'silent fail
@@ -375,7 +374,6 @@ Public Class Main
         Try
             g = e.Graphics
             g.DrawImage(PictureBox1.Image, 25, 25, bmpTemplate.Width, bmpTemplate.Height)
-            g.Dispose()
         Catch ex As Exception
             'silent fail
         End Try
@@ -855,7 +853,7 @@ Public Class Main
         Try
             Dim reg As Microsoft.Win32.RegistryKey
             reg = Microsoft.Win32.Registry.CurrentUser
-            reg = reg.OpenSubKey("SOFTWARE\\" & ProgramName)
+            reg = reg.OpenSubKey("SOFTWARE\" & ProgramName)
             value = reg.GetValue(key, value)
             Return value
         Catch ex As Exception
