@@ -28,22 +28,22 @@ Partial Class Splash
         '
         Me.PictureBox1.Location = New System.Drawing.Point(8, 8)
         Me.PictureBox1.Name = "PictureBox1"
-        Me.PictureBox1.Size = New System.Drawing.Size(304, 160)
+        Me.PictureBox1.Size = New System.Drawing.Size(304, 140)
         Me.PictureBox1.SizeMode = System.Windows.Forms.PictureBoxSizeMode.StretchImage
         Me.PictureBox1.TabIndex = 0
         Me.PictureBox1.TabStop = False
         '
         'Label1
         '
-        Me.Label1.Location = New System.Drawing.Point(8, 176)
+        Me.Label1.Location = New System.Drawing.Point(8, 156)
         Me.Label1.Name = "Label1"
-        Me.Label1.Size = New System.Drawing.Size(304, 32)
+        Me.Label1.Size = New System.Drawing.Size(216, 32)
         Me.Label1.TabIndex = 1
         Me.Label1.Text = "Label1"
         '
         'Button1
         '
-        Me.Button1.Location = New System.Drawing.Point(232, 216)
+        Me.Button1.Location = New System.Drawing.Point(232, 160)
         Me.Button1.Name = "Button1"
         Me.Button1.Size = New System.Drawing.Size(80, 24)
         Me.Button1.TabIndex = 2
@@ -52,7 +52,7 @@ Partial Class Splash
         'Splash
         '
         Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
-        Me.ClientSize = New System.Drawing.Size(320, 248)
+        Me.ClientSize = New System.Drawing.Size(320, 220)
         Me.ControlBox = False
         Me.Controls.Add(Me.PictureBox1)
         Me.Controls.Add(Me.Label1)
