@@ -12,6 +12,7 @@ Imports PSPCOVERZ
 Public Module Driver
     Private ReadOnly work As New System.Collections.Concurrent.BlockingCollection(Of Action)
     Private uiThread As Thread
+    Private ReadOnly watchers As New List(Of System.Windows.Forms.Timer)
 
     ''' <summary>
     ''' Runs body on the one UI thread that all tests share, as Mono's WinForms serves one thread's
@@ -47,6 +48,8 @@ Public Module Driver
                          failure = ExceptionDispatchInfo.Capture(ex)
                      End Try
                      watchdog.Dispose()
+                     watchers.ForEach(Sub(w) w.Dispose())
+                     watchers.Clear()
                      ' What a failed test left open must not answer for the next one.
                      For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
                          f.Dispose()
@@ -89,6 +92,7 @@ Public Module Driver
     ''' </summary>
     Public Sub WhenShown(ByVal fits As Func(Of Form, Boolean), ByVal answer As Action(Of Form))
         Dim timer As New System.Windows.Forms.Timer With {.Interval = 100}
+        watchers.Add(timer)
         AddHandler timer.Tick, Sub()
                                    For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
                                        If f.Visible AndAlso fits(f) Then
