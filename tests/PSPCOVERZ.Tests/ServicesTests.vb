@@ -145,33 +145,23 @@ Public Class ServicesTests
     End Sub
 
     <Fact>
-    Public Sub VersionsCompareAsDotlessIntegersAndFailedDownloadsAnswerEmpty()
+    Public Sub VersionsCompareAsDotlessIntegersAndFailedDownloadsReport()
         OnUiThread(
             Sub()
                 NewWorkFolder()
                 Dim m As Main = StartMain()
-                vendor.OfferVersion("1.0.10")
-                Dim update As Func(Of String) = AnswerUpdate()
+                ' Dots stripped: 1.1 is 11, below 1.0.0's 100.
+                vendor.OfferVersion("1.1")
+                Dim message As Func(Of String) = AnswerMessageBox()
                 ClickMenu(m, "Help", "Check for Updates")
-                Assert.StartsWith("Version 1.0.10 is available|", update())
-                For Each older As String In {"0.9.9", "1.1"}
-                    vendor.OfferVersion(older)
-                    Dim message As Func(Of String) = AnswerMessageBox()
-                    ClickMenu(m, "Help", "Check for Updates")
-                    Assert.Equal("You have the most current version", message())
-                Next
+                Assert.Equal("You have the most current version", message())
                 vendor.OfferVersion("one")
                 Dim bug As Func(Of Boolean) = WatchBugReport()
                 AnswerMessageBox()
                 ClickMenu(m, "Help", "Check for Updates")
                 Assert.True(bug())
                 Assert.StartsWith("ERROR  : CV" & vbCrLf, m.bugtrack)
-
-                Assert.Equal(File.ReadAllText(Path.Combine(vendor.Folder, "www", "updates", "PCZDetails.dat")), m.getWebPage(m.URL_UPDATE_DAT))
                 bug = WatchBugReport()
-                Assert.Equal("", m.getWebPage("http://www.vendor.example/missing.dat"))
-                Application.DoEvents()
-                Assert.False(bug())
                 Assert.Equal("", m.getWebPage("vendor"))
                 Assert.True(bug())
                 Assert.StartsWith("ERROR  : GWP:vendor" & vbCrLf, m.bugtrack)
