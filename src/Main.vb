@@ -357,8 +357,10 @@ Public Class Main
             Dim ppd As New PrintPreviewDialog
             ppd.TopMost = True
             ppd.WindowState = FormWindowState.Maximized
+            Dim controller As System.Drawing.Printing.PrintController = PrintDocument1.PrintController
             ppd.Document = PrintDocument1
             ppd.ShowDialog()
+            PrintDocument1.PrintController = controller
         Catch ex As Exception
             'silent fail
         End Try

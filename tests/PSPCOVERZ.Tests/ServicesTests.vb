@@ -127,6 +127,14 @@ Public Class ServicesTests
                                                  End Sub)
                 ClickMenu(m, "File", "Print Preview")
                 Assert.All(RedAndBlue(preview), Sub(n) Assert.InRange(n, 100, Integer.MaxValue))
+                ' After the preview, Print still reaches the printer.
+                before = Directory.GetFiles(pdfs).Length
+                ClickMenu(m, "File", "Print")
+                deadline = Now.AddSeconds(30)
+                While Directory.GetFiles(pdfs).Length = before AndAlso Now < deadline
+                    Threading.Thread.Sleep(200)
+                End While
+                Assert.Equal(before + 1, Directory.GetFiles(pdfs).Length)
 
                 Dim seen As New List(Of Boolean)
                 For Each answer As String In {"OK", "Cancel", "Cancel"}
