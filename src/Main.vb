@@ -250,9 +250,7 @@ Public Class Main
     Private Function CheckVersion(ByVal VersionInfo As String) As Boolean
         Try
             Dim current As String = Application.ProductVersion
-            current = current.Replace(".", "")
-            VersionInfo = VersionInfo.Replace(".", "")
-            If CInt(current) < CInt(VersionInfo) Then
+            If New Version(current) < New Version(VersionInfo) Then
                 Return True
             Else
                 Return False

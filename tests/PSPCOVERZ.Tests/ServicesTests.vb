@@ -153,13 +153,17 @@ Public Class ServicesTests
     End Sub
 
     <Fact>
-    Public Sub VersionsCompareAsDotlessIntegersAndFailedDownloadsReport()
+    Public Sub VersionsCompareByPartsAndFailedDownloadsReport()
         OnUiThread(
             Sub()
                 NewWorkFolder()
                 Dim m As Main = StartMain()
-                ' Dots stripped: 1.1 is 11, below 1.0.0's 100.
+                ' 1.1 is newer than 1.0.0 although it has fewer digits; 0.9.10 is older though it has more.
                 vendor.OfferVersion("1.1")
+                Dim update As Func(Of String) = AnswerUpdate()
+                ClickMenu(m, "Help", "Check for Updates")
+                Assert.StartsWith("Version 1.1 is available|", update())
+                vendor.OfferVersion("0.9.10")
                 Dim message As Func(Of String) = AnswerMessageBox()
                 ClickMenu(m, "Help", "Check for Updates")
                 Assert.Equal("You have the most current version", message())
