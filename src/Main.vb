@@ -109,9 +109,10 @@ Public Class Main
     ''' </summary>
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim loadingForm As Splash
-        ' Trim strips backslashes at both ends, so a drive root such as "C:\" becomes "C:", and
-        ' the config path then reads "C:\CONFIG.DAT" without a doubled separator.
-        ApplicationFolder = Environment.CurrentDirectory.Trim("\")
+        ' TrimEnd strips trailing backslashes, so a drive root such as "C:\" becomes "C:", and
+        ' the config path then reads "C:\CONFIG.DAT" without a doubled separator; a share path
+        ' keeps its leading "\\".
+        ApplicationFolder = Environment.CurrentDirectory.TrimEnd("\")
         LoadConfigFile(ApplicationFolder & "\CONFIG.DAT")
         Form_Setup()
         ' Resource names carry the root namespace prefix used for manifest resources; a name that
@@ -307,6 +308,8 @@ Public Class Main
             ' The response body is read to the end so the request completes; its content is not
             ' used.
             webpage = objStreamReader.ReadToEnd
+            objStreamReader.Close()
+            objResponse.Close()
         Catch ex As Exception
             'silent catch
         End Try
@@ -338,6 +341,8 @@ Public Class Main
     Private Sub PrintButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Try
             If PictureBox1.Image IsNot Nothing Then
+                ' Removed first, so repeated prints keep one added handler instead of piling them up.
+                RemoveHandler PrintDocument1.PrintPage, AddressOf PrintDocumentHandler
                 AddHandler PrintDocument1.PrintPage, AddressOf PrintDocumentHandler
                 PrintDocument1.Print()
             End If
@@ -459,11 +464,14 @@ Public Class Main
             'If OK was clicked (=1) then get the file name in the textfield
             If result = DialogResult.OK Then
                 TextBoxImage1Load.Text = OpenFileDialog1.FileName
-                ' A Bitmap built from a path keeps that file open for as long as the bitmap lives.
+                ' A Bitmap built from a path keeps that file open for as long as the bitmap lives,
+                ' so the replaced one is disposed once the picture box no longer shows it.
+                Dim previous As Bitmap = bmpImage1
                 bmpImage1 = New System.Drawing.Bitmap(TextBoxImage1Load.Text)
 
                 'LOAD WINDOW WITH PICTURES
                 PictureBoxImage1.Image = bmpImage1
+                If previous IsNot Nothing Then previous.Dispose()
                 Label1W.Text = "Width: " & bmpImage1.Width
                 Label1H.Text = "Height: " & bmpImage1.Height
                 redraw_image()
@@ -509,9 +517,11 @@ Public Class Main
             'If OK was clicked (=1) then get the file name in the textfield
             If result = DialogResult.OK Then
                 TextBoxImage2Load.Text = OpenFileDialog1.FileName
+                Dim previous As Bitmap = bmpImage2
                 bmpImage2 = New System.Drawing.Bitmap(TextBoxImage2Load.Text)
                 'LOAD WINDOW WITH PICTURES
                 PictureBoxImage2.Image = bmpImage2
+                If previous IsNot Nothing Then previous.Dispose()
                 Label2W.Text = "Width: " & bmpImage2.Width
                 Label2H.Text = "Height: " & bmpImage2.Height
                 redraw_image()
@@ -522,7 +532,7 @@ Public Class Main
     End Sub
 
     Private Sub MenuExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem5.Click
-        End
+        Me.Close()
     End Sub
 
     ''' <summary>
@@ -738,8 +748,10 @@ Public Class Main
             gDrawing.DrawImage(frame, 0, 0)
 
             'LOAD WINDOW WITH PICTURES
+            Dim previous As Image = PictureBox1.Image
             PictureBox1.Image = midas
             'REMOVE DISPOSABLE IMAGES FROM MEMORY
+            If previous IsNot Nothing Then previous.Dispose()
             frame.Dispose()
             'REMOVE DISPOSABLE GRAPHICS FROM MEMORY
             gDrawing.Dispose()
@@ -770,7 +782,9 @@ Public Class Main
             'If OK was clicked (=1) then get the file name in the textfield
             If result = DialogResult.OK Then
                 TextBoxTemplate.Text = OpenFileDialog1.FileName
+                Dim previous As Bitmap = bmpTemplate
                 bmpTemplate = New System.Drawing.Bitmap(TextBoxTemplate.Text)
+                If previous IsNot Nothing Then previous.Dispose()
                 redraw_image()
             End If
         Catch ex As Exception
@@ -824,6 +838,8 @@ Public Class Main
             objResponse = objRequest.GetResponse
             objStreamReader = New StreamReader(objResponse.GetResponseStream, System.Text.Encoding.ASCII)
             webpage = objStreamReader.ReadToEnd
+            objStreamReader.Close()
+            objResponse.Close()
             Return webpage
         Catch ex As Exception
             getWebPage = ""
