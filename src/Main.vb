@@ -58,7 +58,7 @@ Public Class Main
     Public URL_UPDATE_FILE As String = "http://www.vendor.example/downloads/PSPCOVERZSetup.zip"
     Public ProgramName As String = "PSPCoverz"
     ''' <summary>
-    ''' True while the splash screen is up; Form1_Load spins on it and continues only once it turns
+    ''' True while the splash screen is up; Main_Load spins on it and continues only once it turns
     ''' False.
     ''' </summary>
     Public splashdisplayed As Boolean
@@ -107,7 +107,7 @@ Public Class Main
     ''' Settings are loaded before Form_Setup because Form_Setup reads the saved window bounds
     ''' through GetReg; with no CONFIG.DAT, the current bounds remain as defaults.
     ''' </summary>
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub Main_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim loadingForm As Splash
         ' TrimEnd strips trailing backslashes, so a drive root such as "C:\" becomes "C:", and
         ' the config path then reads "C:\CONFIG.DAT" without a doubled separator; a share path
@@ -575,15 +575,15 @@ Public Class Main
     End Sub
 
     Private Sub MenuDonate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem17.Click
-        Dim loadingForm As Donate
-        loadingForm = New Donate
-        loadingForm.ShowDialog()
+        Dim donateForm As Donate
+        donateForm = New Donate
+        donateForm.ShowDialog()
     End Sub
 
     Private Sub MenuAbout_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem18.Click
-        Dim loadingForm As About
-        loadingForm = New About
-        loadingForm.ShowDialog()
+        Dim aboutForm As About
+        aboutForm = New About
+        aboutForm.ShowDialog()
     End Sub
 
     Private Sub MenuPageSetup_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem19.Click
@@ -732,12 +732,12 @@ Public Class Main
     ''' </summary>
     Private Sub redraw_image()
         Try
-            Dim midas As New Bitmap(bmpTemplate.Width, bmpTemplate.Height)
+            Dim composite As New Bitmap(bmpTemplate.Width, bmpTemplate.Height)
             ' Transparency is applied to a copy, so bmpTemplate keeps the original color for the
             ' GetPixel read on the next redraw.
             Dim frame As New Bitmap(bmpTemplate)
             Dim gDrawing As Graphics
-            gDrawing = Graphics.FromImage(midas)
+            gDrawing = Graphics.FromImage(composite)
 
             'LAYOUT User images
             gDrawing.DrawImage(bmpImage2, XSize2.Value, YSize2.Value, WidthSize2.Value, HeightSize2.Value)
@@ -749,7 +749,7 @@ Public Class Main
 
             'LOAD WINDOW WITH PICTURES
             Dim previous As Image = PictureBox1.Image
-            PictureBox1.Image = midas
+            PictureBox1.Image = composite
             'REMOVE DISPOSABLE IMAGES FROM MEMORY
             If previous IsNot Nothing Then previous.Dispose()
             frame.Dispose()
