@@ -1000,7 +1000,7 @@ Public Class Main
                 colsetup = colsetup & lv.Name & ".Columns(" & lngCounter.ToString & ").Width = " & lv.Columns.Item(lngCounter).Width.ToString & vbCrLf
             Next
         Catch ex As Exception
-            BugReport("SLCW:" & lv.Name.ToString, ex.Message)
+            BugReport("SLCW:" & lv.Name, ex.Message)
         End Try
     End Sub
     Public Sub Load_Listview_Columns_Width(ByVal lv As ListView)
@@ -1010,7 +1010,7 @@ Public Class Main
                 lv.Columns.Item(lngCounter).Width = GetReg(lv.Name & lngCounter.ToString.Trim(" "), lv.Columns.Item(lngCounter).Width)
             Next
         Catch ex As Exception
-            BugReport("LLCW:" & lv.Name.ToString, ex.Message)
+            BugReport("LLCW:" & lv.Name, ex.Message)
         End Try
     End Sub
     ''' <summary>
@@ -1149,7 +1149,7 @@ Public Class Main
                 Next
             Next
         Catch ex As Exception
-            BugReport("RLV:" & lv.Name.ToString, ex.Message)
+            BugReport("RLV:" & lv.Name, ex.Message)
         End Try
     End Sub
 
@@ -1179,14 +1179,14 @@ Public Class Main
                         PrintLine(FileNumber, x)
                     Next
                 Catch ex As Exception
-                    MsgBox("Could Not Write To File " & filename & vbCrLf & vbCrLf & "ERROR: " & ex.Message, 48)
+                    MsgBox("Could Not Write To File " & filename & vbCrLf & vbCrLf & "ERROR: " & ex.Message, MsgBoxStyle.Exclamation)
                 End Try
                 FileClose(FileNumber)
             Else
                 File.Delete(filename)
             End If
         Catch ex As Exception
-            BugReport("WLV:" & lv.Name.ToString, ex.Message)
+            BugReport("WLV:" & lv.Name, ex.Message)
         End Try
     End Sub
 
